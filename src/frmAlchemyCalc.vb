@@ -431,6 +431,12 @@ Public Class frmAlchemyCalc
 
                             For intEffect = 1 To 4
 
+                                ' i and intEachLevel are For counters that the blocks below may
+                                ' overwrite. They are saved here and put back after the comparison
+                                ' so the outer loops resume from their own values.
+                                intLastEnd = i
+                                intLastPos = intEachLevel
+
                                 ' A slot is compared with a different slot. When j equals i, i
                                 ' moves to the next slot. At the last slot, the rest of this j is
                                 ' skipped via NextComboBox.
@@ -440,12 +446,6 @@ Public Class frmAlchemyCalc
                                     End If
                                     i = i + 1
                                 End If
-
-                                ' i and intEachLevel are For counters that the next block may
-                                ' overwrite. They are saved here and put back after the comparison
-                                ' so the outer loops resume from their own values.
-                                intLastEnd = i
-                                intLastPos = intEachLevel
 
                                 'Mark the CBO that calls the method as having the focus
                                 'making that CBO the One that will be given the browse
@@ -687,7 +687,7 @@ NextComboBox:
                 'no longer has control to change it.
                 cboIngredient1.Enabled = False
             Else
-                MsgBox("Cannot unlock ingredient if ""-none-"" is selected.", 16)
+                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", 16)
             End If
         Else
             cmdLock1.Text = ""

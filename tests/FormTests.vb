@@ -78,6 +78,23 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub CombiningComparesEveryPairOfBoxes()
+        Using f As New AlchemyCalc.frmAlchemyCalc
+            f.Show()
+            f.chkAllIngredients.Checked = True
+            f.cboIngredient1.SelectedItem = "Duskcap"
+            f.cboIngredient2.SelectedItem = "Bogwort"
+            f.cboIngredient3.SelectedItem = "Pale Lichen"
+            Assert.Equal("Calm Mind", Results(f))
+            f.cboLevel.SelectedItem = "2"
+            Assert.Equal("Calm Mind", Results(f))
+            f.cboLevel.SelectedItem = "4"
+            f.cboIngredient4.SelectedItem = "Thornberry"
+            Assert.Equal("Blurred Vision,Calm Mind,Sour Stomach,Swift Feet", Results(f))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LevelKeepsTheEffectsAmongTheFirstOfBoth()
         Using f As New AlchemyCalc.frmAlchemyCalc
             f.Show()
