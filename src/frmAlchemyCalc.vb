@@ -40,6 +40,7 @@ Public Class frmAlchemyCalc
         ' AlchemyFile, and every lookup searches that string.
         Dim reader As StreamReader = File.OpenText(AppPath() + "\Alchemy.ini")
         AlchemyFile = reader.ReadToEnd()
+        reader.Close()
 
     End Sub
 
@@ -100,8 +101,8 @@ Public Class frmAlchemyCalc
             If radPotion.Checked = True And radPotion.Enabled = True Then
                 strEffectType = cboPotion.Text
             Else
-                'Force the All Ingredients option == Damage Willpower
-                strEffectType = "Damage Willpower"
+                'Force the All Ingredients option == "*", the marker that starts each ingredient
+                strEffectType = "*"
 
             End If
         End If
@@ -109,9 +110,9 @@ Public Class frmAlchemyCalc
         If strEffectType <> "" Then
 
 
-            ' In all-ingredients mode the forced effect text only serves as the stop condition.
-            ' Ingredients are stepped by their "*" markers, so the walk stops once that text no
-            ' longer appears after the current position.
+            ' In all-ingredients mode the forced "*" only serves as the stop condition.
+            ' Ingredients are stepped by their "*" markers, so the walk stops once no marker
+            ' follows the current position, or the marker found is the "*" that ends the file.
             Do While InStr(intInstr + 1, AlchemyFile, strEffectType) <> 0
 
 
@@ -119,12 +120,14 @@ Public Class frmAlchemyCalc
 
 
                     intInstr = InStr(intInstr + 1, AlchemyFile, "*") + 1
+                    If intInstr > Len(AlchemyFile) Then Exit Do
 
 
                 Else
                     ' Appending vbCrLf means the effect must end its line. An effect whose name is
                     ' the start of a longer one is not matched at the longer name.
                     intInstr = InStr(intInstr + 1, AlchemyFile, strEffectType & vbCrLf)
+                    If intInstr = 0 Then Exit Do
                 End If
 
                 strIngredient = GetIngredient(intInstr) & vbCrLf
@@ -282,10 +285,10 @@ Public Class frmAlchemyCalc
 
                 Dim l1s1, l1s2, l1s3, l1s4 As Integer
 
-                ' Mid(..., 4) drops the three-character "(n)" prefix that CompileIngredients puts
-                ' in front of the name. Example: "(2)Name" becomes "Name", which is then found in
-                ' the file.
-                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, 4))
+                ' Mid drops the "(n)" prefix that CompileIngredients puts in front of the name,
+                ' and keeps a name without one, as All Ingredients lists them. Example: "(2)Name"
+                ' becomes "Name", which is then found in the file.
+                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, InStr(cboIngredient1.Text, ")") + 1))
 
                 ' The first "1st" label after the ingredient's name is taken as its own, so each
                 ' entry must list its labels after its name. Text from five characters past the
@@ -295,19 +298,19 @@ Public Class frmAlchemyCalc
 
                 strList(1, 1) = Mid(AlchemyFile, intStart + 5, l1s1 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, InStr(cboIngredient1.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "2nd")
                 l1s2 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(1, 2) = Mid(AlchemyFile, intStart + 5, l1s2 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, InStr(cboIngredient1.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "3rd")
                 l1s3 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(1, 3) = Mid(AlchemyFile, intStart + 5, l1s3 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient1.Text, InStr(cboIngredient1.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "4th")
                 l1s4 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
@@ -323,25 +326,25 @@ Public Class frmAlchemyCalc
 
                 Dim l2s1, l2s2, l2s3, l2s4 As Integer
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, InStr(cboIngredient2.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "1st")
                 l2s1 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(2, 1) = Mid(AlchemyFile, intStart + 5, l2s1 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, InStr(cboIngredient2.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "2nd")
                 l2s2 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(2, 2) = Mid(AlchemyFile, intStart + 5, l2s2 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, InStr(cboIngredient2.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "3rd")
                 l2s3 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(2, 3) = Mid(AlchemyFile, intStart + 5, l2s3 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient2.Text, InStr(cboIngredient2.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "4th")
                 l2s4 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
@@ -358,25 +361,25 @@ Public Class frmAlchemyCalc
 
                 Dim l3s1, l3s2, l3s3, l3s4 As Integer
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, InStr(cboIngredient3.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "1st")
                 l3s1 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(3, 1) = Mid(AlchemyFile, intStart + 5, l3s1 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, InStr(cboIngredient3.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "2nd")
                 l3s2 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(3, 2) = Mid(AlchemyFile, intStart + 5, l3s2 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, InStr(cboIngredient3.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "3rd")
                 l3s3 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(3, 3) = Mid(AlchemyFile, intStart + 5, l3s3 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient3.Text, InStr(cboIngredient3.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "4th")
                 l3s4 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
@@ -392,25 +395,25 @@ Public Class frmAlchemyCalc
 
                 Dim l4s1, l4s2, l4s3, l4s4 As Integer
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, InStr(cboIngredient4.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "1st")
                 l4s1 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(4, 1) = Mid(AlchemyFile, intStart + 5, l4s1 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, InStr(cboIngredient4.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "2nd")
                 l4s2 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(4, 2) = Mid(AlchemyFile, intStart + 5, l4s2 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, InStr(cboIngredient4.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "3rd")
                 l4s3 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
                 strList(4, 3) = Mid(AlchemyFile, intStart + 5, l4s3 - (intStart + 5))
 
-                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, 4))
+                intPos = InStr(AlchemyFile, Mid(cboIngredient4.Text, InStr(cboIngredient4.Text, ")") + 1))
                 intStart = InStr(intPos, AlchemyFile, "4th")
                 l4s4 = InStr(intStart + 5, AlchemyFile, Chr(13))
 
@@ -691,10 +694,10 @@ NextComboBox:
             End If
         Else
             cmdLock1.Text = ""
-            If radPotion.Checked = True And radPotion.Text <> "[Choose Effect]" Then
+            If radPotion.Checked = True And cboPotion.Text <> "[Choose Effect]" Then
                 cboIngredient1.Enabled = True
             Else
-                If radPoison.Checked = True And radPoison.Text <> "[Choose Effect]" Then
+                If radPoison.Checked = True And cboPoison.Text <> "[Choose Effect]" Then
                     cboIngredient1.Enabled = True
                 Else
                     If chkAllIngredients.Checked = True Then

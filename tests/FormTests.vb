@@ -46,6 +46,10 @@ Public Class FormTests
             Assert.Equal("-none-,(4)Glimmerroot,(2)Duskcap,(4)Thornberry,(1)Pale Lichen", Items(f.cboIngredient4))
             Assert.True(f.cboIngredient1.Enabled)
             Assert.False(f.cboIngredient2.Enabled Or f.cboIngredient3.Enabled Or f.cboIngredient4.Enabled)
+            ' A file whose last line, an effect, has no line break after it.
+            f.AlchemyFile = Left(f.AlchemyFile, Len(f.AlchemyFile) - 3)
+            f.cboPotion.SelectedItem = "Mend Wounds"
+            Assert.Equal("-none-,(1)Glimmerroot,(3)Frostpetal,(2)Saltmoss", Items(f.cboIngredient1))
         End Using
     End Sub
 
@@ -58,6 +62,10 @@ Public Class FormTests
             Assert.False(f.cboPotion.Enabled)
             f.chkAllIngredients.Checked = False
             Assert.True(f.cboPotion.Enabled)
+            ' An ingredient added after the last one that gives Damage Willpower.
+            f.AlchemyFile &= "Moonmoss" & vbCrLf & "1st: Calm Mind" & vbCrLf & "2nd: Chill Bones" & vbCrLf & "3rd: Swift Feet" & vbCrLf & "4th: Sour Stomach" & vbCrLf & "*"
+            f.chkAllIngredients.Checked = True
+            Assert.EndsWith(",Cinderleaf,Pale Lichen,Moonmoss", Items(f.cboIngredient1))
         End Using
     End Sub
 
@@ -81,6 +89,8 @@ Public Class FormTests
     Public Sub CombiningComparesEveryPairOfBoxes()
         Using f As New AlchemyCalc.frmAlchemyCalc
             f.Show()
+            ' Stonewort ends with "wort", as Bogwort does less its first three characters.
+            f.AlchemyFile = "*Stonewort" & vbCrLf & "1st: Swift Feet" & vbCrLf & "2nd: Night Sight" & vbCrLf & "3rd: Mend Wounds" & vbCrLf & "4th: Warm Blood" & vbCrLf & f.AlchemyFile
             f.chkAllIngredients.Checked = True
             f.cboIngredient1.SelectedItem = "Duskcap"
             f.cboIngredient2.SelectedItem = "Bogwort"
