@@ -267,7 +267,7 @@ Public Class frmAlchemyCalc
     Private Sub Make()
 
         Dim intPos, intStart, intEnd, intLevel, i, j As Integer
-        Dim intLastEnd, intLastPos, intEffect As Integer
+        Dim intSavedI, intSavedEachLevel, intEffect As Integer
         ' Row is the ingredient slot (1 to 4) and column is the effect order (1st to 4th). Index 0
         ' is never used. Slots with no ingredient stay Nothing.
         Dim strList(4, 4)
@@ -437,8 +437,8 @@ Public Class frmAlchemyCalc
                                 ' i and intEachLevel are For counters that the blocks below may
                                 ' overwrite. They are saved here and put back after the comparison
                                 ' so the outer loops resume from their own values.
-                                intLastEnd = i
-                                intLastPos = intEachLevel
+                                intSavedI = i
+                                intSavedEachLevel = intEachLevel
 
                                 ' A slot is compared with a different slot. When j equals i, i
                                 ' moves to the next slot. At the last slot, the rest of this j is
@@ -474,8 +474,8 @@ Public Class frmAlchemyCalc
                                 End If
 
 
-                                i = intLastEnd
-                                intEachLevel = intLastPos
+                                i = intSavedI
+                                intEachLevel = intSavedEachLevel
 
                             Next
 
