@@ -31,7 +31,7 @@ Public Class frmAlchemyCalc
 #End Region
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAlchemyCalc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set before the file is read. The selection handlers and Make do nothing until then,
         ' which covers events raised during InitializeComponent.
         bolFormLoaded = True
