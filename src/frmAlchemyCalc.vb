@@ -675,7 +675,7 @@ NextComboBox:
         ' Only the box the user can currently change may be locked. The lock state is kept solely
         ' in the button text: "X" is locked, "" is unlocked.
         If cboIngredient1.Enabled = False And cmdLock1.Text = "" Then
-            MsgBox("Cannot lock ingredient if it is not enabled.", 16)
+            MsgBox("Cannot lock ingredient if it is not enabled.", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -690,7 +690,7 @@ NextComboBox:
                 'no longer has control to change it.
                 cboIngredient1.Enabled = False
             Else
-                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", 16)
+                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", MsgBoxStyle.Critical)
             End If
         Else
             cmdLock1.Text = ""
@@ -714,7 +714,7 @@ NextComboBox:
     Private Sub cmdLock2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLock2.Click
 
         If cboIngredient2.Enabled = False And cmdLock2.Text = "" Then
-            MsgBox("Cannot lock ingredient if it is not enabled.", 16)
+            MsgBox("Cannot lock ingredient if it is not enabled.", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -729,7 +729,7 @@ NextComboBox:
                 'no longer has control to change it.
                 cboIngredient2.Enabled = False
             Else
-                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", 16)
+                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", MsgBoxStyle.Critical)
             End If
         Else
             cmdLock2.Text = ""
@@ -742,7 +742,7 @@ NextComboBox:
     Private Sub cmdLock3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLock3.Click
 
         If cboIngredient3.Enabled = False And cmdLock3.Text = "" Then
-            MsgBox("Cannot lock ingredient if it is not enabled.", 16)
+            MsgBox("Cannot lock ingredient if it is not enabled.", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -757,7 +757,7 @@ NextComboBox:
                 'no longer has control to change it.
                 cboIngredient3.Enabled = False
             Else
-                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", 16)
+                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", MsgBoxStyle.Critical)
             End If
         Else
             cmdLock3.Text = ""
@@ -769,7 +769,7 @@ NextComboBox:
     Private Sub cmdLock4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLock4.Click
 
         If cboIngredient4.Enabled = False And cmdLock4.Text = "" Then
-            MsgBox("Cannot lock ingredient if it is not enabled.", 16)
+            MsgBox("Cannot lock ingredient if it is not enabled.", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -784,7 +784,7 @@ NextComboBox:
                 'no longer has control to change it.
                 cboIngredient4.Enabled = False
             Else
-                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", 16)
+                MsgBox("Cannot lock ingredient if ""-none-"" is selected.", MsgBoxStyle.Critical)
             End If
         Else
             cmdLock4.Text = ""
